@@ -86,7 +86,7 @@ Public Class Form_VerDwl
                 NewBatchData = NewBatchData.Replace("%PRGUPD%", WEB_EXEUPD_DAT)
 
                 ' fix drive/folder change
-                myDrive = Left(DAT_Path, 2)
+                myDrive = Strings.Left(DAT_Path, 2)
                 myFolder = Mid(DAT_Path, 3)
 
                 ' use no CMD window mode

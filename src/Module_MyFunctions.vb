@@ -362,6 +362,36 @@ Module Module_MyFunctions
         End Try
     End Function
 
+    'ENCRYPT STRING (AES, BASE64) //
+    Public Function my_Encrypt(my_Text As String, my_Key As Byte()) As String
+        If my_Text Is Nothing OrElse my_Text = "" Then Return ""
+        If my_Key Is Nothing Then my_Key = CFG_PwdBytes
+        ' The random IV is stored in front of the cipher text, so the same text gives a different
+        ' value each time and still fits one .ini line.
+        Using my_AES As Aes = Aes.Create()
+            my_AES.Key = my_Key
+            Dim my_Plain As Byte() = Encoding.UTF8.GetBytes(my_Text)
+            Dim my_Cipher As Byte() = my_AES.CreateEncryptor().TransformFinalBlock(my_Plain, 0, my_Plain.Length)
+            Return Convert.ToBase64String(my_AES.IV.Concat(my_Cipher).ToArray())
+        End Using
+    End Function
+
+    'DECRYPT STRING //
+    Public Function my_Decrypt(my_Text As String, my_Key As Byte()) As String
+        If my_Key Is Nothing Then my_Key = CFG_PwdBytes
+        Try
+            Dim my_Data As Byte() = Convert.FromBase64String(my_Text)
+            Using my_AES As Aes = Aes.Create()
+                my_AES.Key = my_Key
+                my_AES.IV = my_Data.Take(16).ToArray()
+                Return Encoding.UTF8.GetString(my_AES.CreateDecryptor().TransformFinalBlock(my_Data, 16, my_Data.Length - 16))
+            End Using
+        Catch ex As Exception
+            ' Nothing, "" and text that does not decrypt all give "".
+            Return ""
+        End Try
+    End Function
+
     'CALCULATE MD5 FILE //
     Public Function Calculate_File_MD5(my_File As String, Optional my_FilterChars As Boolean = False) As String
         Try
