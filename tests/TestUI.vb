@@ -1,0 +1,93 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs every test on one UI thread, as the program runs on one (My.Forms keeps one default
+''' instance per thread). Message boxes that the program shows are closed and their texts kept.
+''' </summary>
+Public Module TestUI
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly Work As New BlockingCollection(Of Action)
+    Private UIThread As Thread
+
+    Public Sub OnUI(my_Action As Action)
+        If UIThread Is Nothing Then
+            UIThread = New Thread(AddressOf Pump) With {.IsBackground = True}
+            UIThread.SetApartmentState(ApartmentState.STA)
+            UIThread.Start()
+        End If
+        Dim failure As Exception = Nothing
+        Dim done As New ManualResetEventSlim
+        Work.Add(Sub()
+                     Try
+                         my_Action()
+                     Catch ex As Exception
+                         failure = ex
+                     End Try
+                     done.Set()
+                 End Sub)
+        If Not done.Wait(180000) Then Throw New TimeoutException()
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    Private Sub Pump()
+        Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                        If f.GetType().Name = "MessageBoxForm" Then
+                                            Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                                            f.Close()
+                                        End If
+                                    Next
+                                End Sub
+        closer.Start()
+        Do
+            Dim job As Action = Nothing
+            If Work.TryTake(job, 20) Then job() Else Application.DoEvents()
+        Loop
+    End Sub
+
+    ''' <summary>Lets the program's timers and windows run for a while.</summary>
+    Public Sub Wait(my_Milliseconds As Integer)
+        Dim until As DateTime = Now.AddMilliseconds(my_Milliseconds)
+        While Now < until
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+    End Sub
+
+    ''' <summary>Clears the settings (.ini and registry) and the open windows, then starts Form_Main
+    ''' as My.Application does: its default instance is shown and Form_Main_Load runs.</summary>
+    Public Sub StartProgram(Optional my_Settings As String = "")
+        StopProgram()
+        Init_PRG_Data(Application.ExecutablePath)
+        File.WriteAllText(DAT_Config, my_Settings)
+        Using my_Key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+            my_Key.DeleteValue(PRG_Name, False)
+        End Using
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\MelnoRo.com", False)
+        Messages.Clear()
+        Form_Main.Show()
+        Wait(300)
+    End Sub
+
+    Public Sub StopProgram()
+        My.Forms.Form_About = Nothing
+        My.Forms.Form_Register = Nothing
+        My.Forms.Form_VerDwl = Nothing
+        My.Forms.Form_Main = Nothing
+        PRG_Exit = False
+    End Sub
+
+    ''' <summary>Calls one of the program's private handlers, as its event would.</summary>
+    Public Sub Raise(my_Target As Object, my_Handler As String)
+        my_Target.GetType().GetMethod(my_Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(my_Target, {Nothing, EventArgs.Empty})
+    End Sub
+
+    Public Function GetField(my_Target As Object, my_Name As String) As Object
+        Return my_Target.GetType().GetField(my_Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(my_Target)
+    End Function
+End Module
