@@ -428,7 +428,7 @@ Partial Public Class Form_Main
         Form_About.Show()
     End Sub
 
-    Private Sub HDDLED_MouseClick(sender As Object, e As MouseEventArgs) Handles HDDLED_SysTray.Click
+    Private Sub HDDLED_MouseClick(sender As Object, e As MouseEventArgs) Handles HDDLED_SysTray.MouseClick
         ' A left click toggles the form between shown and hidden. Other buttons are ignored here.
         If e.Button = Windows.Forms.MouseButtons.Left Then
             If GLB_FRM_Main_Visible Then

@@ -12,6 +12,16 @@ Partial Public Class Form_Main
         End If
     End Sub
 
+    Private Sub ToolStripMenuItem_HideSysTray_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_HideSysTray.Click
+        If ToolStripMenuItem_HideSysTray.Checked Then
+            ToolStripMenuItem_HideSysTray.Checked = False
+            HDDLED_SysTray.Visible = True
+        Else
+            ToolStripMenuItem_HideSysTray.Checked = True
+            HDDLED_SysTray.Visible = False
+        End If
+    End Sub
+
     Private Sub ToolStripMenu_DrivesMonitor(sender As Object, e As EventArgs)
         ' The check state is flipped by hand before counting, so the count below sees the new
         ' state.

@@ -682,7 +682,7 @@ Module Module_MyFunctions
     'READ REGISTRY KEY//
     Private Function Registry_ReadKey(ByVal my_Tree As String, ByVal my_Key As String) As String
         Try
-            Return CStr(My.Computer.Registry.GetValue(my_Tree, my_Key, ""))
+            Return CStr(My.Computer.Registry.GetValue(my_Tree, my_Key, Nothing))
         Catch ex As Exception
             Return Nothing
         End Try

@@ -69,6 +69,13 @@ Public Module TestUI
             my_Key.DeleteValue(PRG_Name, False)
         End Using
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\MelnoRo.com", False)
+        PRG_Licensed = False : PRG_License_Expired = False
+        RestartProgram()
+    End Sub
+
+    ''' <summary>Closes the program and starts it again with the settings it saved.</summary>
+    Public Sub RestartProgram()
+        StopProgram()
         Messages.Clear()
         Form_Main.Show()
         Wait(300)
@@ -85,6 +92,14 @@ Public Module TestUI
     ''' <summary>Calls one of the program's private handlers, as its event would.</summary>
     Public Sub Raise(my_Target As Object, my_Handler As String)
         my_Target.GetType().GetMethod(my_Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(my_Target, {Nothing, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>A left click on the tray icon, raised the way Mono raises it: Click with plain
+    ''' EventArgs, then MouseClick with the button.</summary>
+    Public Sub ClickTray()
+        Dim my_Icon As NotifyIcon = Form_Main.HDDLED_SysTray
+        my_Icon.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(my_Icon, {EventArgs.Empty})
+        my_Icon.GetType().GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(my_Icon, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
     End Sub
 
     Public Function GetField(my_Target As Object, my_Name As String) As Object
