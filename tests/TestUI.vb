@@ -90,8 +90,8 @@ Public Module TestUI
     End Sub
 
     ''' <summary>Calls one of the program's private handlers, as its event would.</summary>
-    Public Sub Raise(my_Target As Object, my_Handler As String)
-        my_Target.GetType().GetMethod(my_Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(my_Target, {Nothing, EventArgs.Empty})
+    Public Sub Raise(my_Target As Object, my_Handler As String, Optional my_Args As EventArgs = Nothing)
+        my_Target.GetType().GetMethod(my_Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(my_Target, {Nothing, If(my_Args, EventArgs.Empty)})
     End Sub
 
     ''' <summary>A left click on the tray icon, raised the way Mono raises it: Click with plain
@@ -104,5 +104,14 @@ Public Module TestUI
 
     Public Function GetField(my_Target As Object, my_Name As String) As Object
         Return my_Target.GetType().GetField(my_Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(my_Target)
+    End Function
+
+    Public Sub SetField(my_Target As Object, my_Name As String, my_Value As Object)
+        my_Target.GetType().GetField(my_Name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(my_Target, my_Value)
+    End Sub
+
+    ''' <summary>The LED window's image for state 1 (idle), 3 (read) or 5 (write).</summary>
+    Public Function FormLED(my_Slot As Integer) As Image
+        Return CType(GetField(Form_Main, "HDD_IconsFORM"), Bitmap())(my_Slot)
     End Function
 End Module
