@@ -180,10 +180,11 @@ Partial Public Class Form_Main
             Dim TRA_Value As String = Config_Read("windowTransparency", "", False)
             Select Case TRA_Value
                 ' The click handler is reused to apply the stored transparency. It receives
-                ' Nothing for the event arguments, so it must not use them.
-                Case "25" : ToolStripMenuItem_Transparency_Click(ToolStripMenuItem_Transparency25, Nothing)
+                ' Nothing for the event arguments, so it must not use them. The stored value is the
+                ' inverse of the item's tag, so "25" selects the item tagged 75.
+                Case "25" : ToolStripMenuItem_Transparency_Click(ToolStripMenuItem_Transparency75, Nothing)
                 Case "50" : ToolStripMenuItem_Transparency_Click(ToolStripMenuItem_Transparency50, Nothing)
-                Case "75" : ToolStripMenuItem_Transparency_Click(ToolStripMenuItem_Transparency75, Nothing)
+                Case "75" : ToolStripMenuItem_Transparency_Click(ToolStripMenuItem_Transparency25, Nothing)
                 Case Else : ToolStripMenuItem_Transparency_Click(ToolStripMenuItem_TransparencyNormal, Nothing)
             End Select
 
