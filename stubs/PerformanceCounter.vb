@@ -16,6 +16,7 @@ Namespace Global.System.Diagnostics
 
         Private PRV_LastBytes As Long = -1
         Private PRV_LastTime As DateTime
+        Private PRV_Device As String
 
         Public ReadOnly Property RawValue As Long
             Get
@@ -46,15 +47,17 @@ Namespace Global.System.Diagnostics
                 Case "Disk Write Bytes/sec" : my_Field = 9
                 Case Else : Throw New InvalidOperationException("Counter '" & CounterName & "' does not exist in the specified Category.")
             End Select
-            ' A /proc/self/mountinfo line: id, parent, major:minor, root, mount point, ...
-            Dim my_Device As String = Nothing
-            For Each my_Line As String In IO.File.ReadAllLines("/proc/self/mountinfo")
-                Dim my_Parts As String() = my_Line.Split(" "c)
-                If my_Parts(4) = InstanceName Then my_Device = my_Parts(2)
-            Next
+            ' The device is found once, as Windows binds a counter to its instance once. A
+            ' /proc/self/mountinfo line: id, parent, major:minor, root, mount point, ...
+            If PRV_Device Is Nothing Then
+                For Each my_Line As String In IO.File.ReadAllLines("/proc/self/mountinfo")
+                    Dim my_Parts As String() = my_Line.Split(" "c)
+                    If my_Parts(4) = InstanceName Then PRV_Device = my_Parts(2)
+                Next
+            End If
             For Each my_Line As String In IO.File.ReadAllLines("/proc/diskstats")
                 Dim my_Parts As String() = my_Line.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
-                If my_Parts(0) & ":" & my_Parts(1) = my_Device Then Return CLng(my_Parts(my_Field)) * 512
+                If my_Parts(0) & ":" & my_Parts(1) = PRV_Device Then Return CLng(my_Parts(my_Field)) * 512
             Next
             Throw New InvalidOperationException("Instance '" & InstanceName & "' does not exist in the specified Category.")
         End Function
