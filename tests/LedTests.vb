@@ -15,7 +15,7 @@ Public Class LedTests
     End Function
 
     Private Shared Sub Disk(my_Args As String)
-        Process.Start("dd", my_Args & " bs=1M count=8 status=none").WaitForExit()
+        Shell("dd " & my_Args & " bs=1M count=8 status=none", AppWinStyle.Hide, True)
     End Sub
 
     <Fact>

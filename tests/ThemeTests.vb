@@ -39,6 +39,17 @@ Public Class ThemeTests
     End Sub
 
     <Fact>
+    Public Sub DownloadNewTheme_HandsTheThemesPageToTheBrowser()
+        OnUI(Sub()
+                 StartProgram()
+                 Dim my_Log As String = Environment.GetEnvironmentVariable("BROWSER_LOG")
+                 File.WriteAllText(my_Log, "")
+                 MenuItem(">> Download a new custom theme <<").PerformClick()
+                 Assert.Equal("https://themes.example/themes/", File.ReadAllText(my_Log).Trim())
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub IncompleteOrBrokenTheme_FallsBackToTheClassicSet()
         OnUI(Sub()
                  StartProgram()
