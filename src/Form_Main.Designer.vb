@@ -1121,7 +1121,6 @@ Partial Class Form_Main
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MinimumSize = New System.Drawing.Size(4, 4)
         Me.Name = "Form_Main"
-        Me.ShowIcon = False
         Me.ShowInTaskbar = False
         Me.Text = "HDDLED PRO"
         Me.TopMost = True

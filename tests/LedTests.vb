@@ -74,6 +74,10 @@ Public Class LedTests
         OnUI(Sub()
                  StartProgram()
                  Assert.Equal(24, Form_Main.Height)
+                 ' The whole window is client area, so the bars at its foot are drawn.
+                 Assert.Equal(Form_Main.Size, Form_Main.ClientSize)
+                 Assert.True(Form_Main.ClientRectangle.Contains(Form_Main.Label_Speed_R.Bounds))
+                 Assert.True(Form_Main.ClientRectangle.Contains(Form_Main.Label_Speed_W.Bounds))
                  Form_Main.TSM_Bars_Speed.PerformClick()
                  Assert.False(Form_Main.Label_Speed_R.Visible)
                  Assert.Equal(18, Form_Main.Height)
