@@ -2,9 +2,9 @@
 ' without an error). Compiled into the program only when not building on Windows; declared as
 ' System.Diagnostics.PerformanceCounter, so inside this program it takes the framework's place.
 ' Only the members the program calls. For the LogicalDisk category it reads the sectors read and
-' written (512 bytes each) from /proc/diskstats for the block device mounted at the instance (the
-' drive name the program passes, "/" for the root file system); a category, counter or instance
-' that does not exist throws, as on Windows.
+' written (512 bytes each) from /proc/diskstats for the block device mounted at the drive of the
+' instance (the drive letter the program passes, "C:", from stubs/DriveInfo.vb, matched in any case
+' as Windows does); a category, counter or instance that does not exist throws, as on Windows.
 Namespace Global.System.Diagnostics
     Public Class PerformanceCounter
         Implements ComponentModel.ISupportInitialize
@@ -50,9 +50,10 @@ Namespace Global.System.Diagnostics
             ' The device is found once, as Windows binds a counter to its instance once. A
             ' /proc/self/mountinfo line: id, parent, major:minor, root, mount point, ...
             If PRV_Device Is Nothing Then
+                Dim my_MountPoint As String = New IO.DriveInfo(InstanceName).VolumeLabel
                 For Each my_Line As String In IO.File.ReadAllLines("/proc/self/mountinfo")
                     Dim my_Parts As String() = my_Line.Split(" "c)
-                    If my_Parts(4) = InstanceName Then PRV_Device = my_Parts(2)
+                    If my_Parts(4) = my_MountPoint Then PRV_Device = my_Parts(2)
                 Next
             End If
             For Each my_Line As String In IO.File.ReadAllLines("/proc/diskstats")

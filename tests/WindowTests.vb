@@ -32,9 +32,9 @@ Public Class WindowTests
     <Fact>
     Public Sub DrivesToMonitor_ReadAsBarredLettersAndOneStaysChecked()
         OnUI(Sub()
-                 StartProgram("HDDtoNotMonitor=|/|")
+                 StartProgram("HDDtoNotMonitor=|C|")
                  Dim my_Item As ToolStripMenuItem = CType(Form_Main.ToolStripMenuItem_HDDMonitor.DropDownItems(0), ToolStripMenuItem)
-                 Assert.Equal("/", my_Item.Tag)
+                 Assert.Equal("C", my_Item.Tag)
                  Assert.False(my_Item.Checked)
                  Assert.Null(Form_Main.Controls("PictureBox_HDD_0"))
                  my_Item.PerformClick()
@@ -78,13 +78,13 @@ Public Class WindowTests
                  Assert.Equal(Color.Red, my_Letter.ForeColor)
                  Assert.True(my_Letter.Font.Bold)
                  Assert.Equal("Warning! Low disk space!", Form_Main.HDDLED_SysTray.BalloonTipTitle)
-                 Assert.StartsWith("/ only ", Form_Main.HDDLED_SysTray.BalloonTipText)
+                 Assert.StartsWith("C: only ", Form_Main.HDDLED_SysTray.BalloonTipText)
                  Form_Main.HDDLED_SysTray.BalloonTipText = ""
                  Raise(Form_Main, "Timer_Rescan_Tick")
                  Assert.Equal("", Form_Main.HDDLED_SysTray.BalloonTipText)
                  Form_Main.TSM_FDS_RepeatWarning.PerformClick()
                  Raise(Form_Main, "Timer_Rescan_Tick")
-                 Assert.StartsWith("/ only ", Form_Main.HDDLED_SysTray.BalloonTipText)
+                 Assert.StartsWith("C: only ", Form_Main.HDDLED_SysTray.BalloonTipText)
                  ' Read back at the next start, where a threshold that no item has falls back to 100.
                  RestartProgram()
                  Assert.True(Form_Main.ToolStripMenuItem_FDS_100.Checked)
