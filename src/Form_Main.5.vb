@@ -47,6 +47,7 @@ Partial Public Class Form_Main
                             ' instance, and throws if either is missing. The value itself is
                             ' discarded.
                             Dim Rvalue As Single = Counter.RawValue
+                            Counter.Dispose()
 
                             mecajo += myDriveInfo_Q.Name
 
@@ -93,6 +94,8 @@ Partial Public Class Form_Main
             Try
                 If PRV_PCounter IsNot Nothing AndAlso PRV_PCounter.Length > 0 Then
                     For Each Item In PRV_PCounter
+                        If Item.pCounterR IsNot Nothing Then Item.pCounterR.Dispose()
+                        If Item.pCounterW IsNot Nothing Then Item.pCounterW.Dispose()
                         If Item.pLabelHDD IsNot Nothing Then
                             RemoveHandler Item.pLabelHDD.MouseDown, AddressOf Form_LED_MouseDown
                             RemoveHandler Item.pLabelHDD.MouseUp, AddressOf Form_LED_MouseUp
@@ -146,6 +149,7 @@ Partial Public Class Form_Main
                         ' PRV_PCounter gets no gap for it, num is not advanced, and its message
                         ' goes into we_cannot instead.
                         Dim Rvalue As Single = Counter.RawValue
+                        Counter.Dispose()
 
 
                         ReDim Preserve PRV_PCounter(num)
@@ -316,7 +320,7 @@ Partial Public Class Form_Main
                     Dim success As Int16 = 0
                     If DAT_LED_Type.StartsWith("THEME|") Then
                         Try
-                            Using archive As ZipArchive = New ZipArchive(New IO.FileStream(DAT_Path & DAT_LED_Type.Replace("THEME|", "") & ".zip", IO.FileMode.Open))
+                            Using my_ZipFile As New IO.FileStream(DAT_Path & DAT_LED_Type.Replace("THEME|", "") & ".zip", IO.FileMode.Open), archive As ZipArchive = New ZipArchive(my_ZipFile)
                                 For Each entry As ZipArchiveEntry In archive.Entries
                                     If entry.FullName.ToUpper.StartsWith("LED_I") Then
                                         HDD_IconsFORM(1) = Image.FromStream(entry.Open)

@@ -7,6 +7,7 @@
 ' as Windows does); a category, counter or instance that does not exist throws, as on Windows.
 Namespace Global.System.Diagnostics
     Public Class PerformanceCounter
+        Inherits ComponentModel.Component
         Implements ComponentModel.ISupportInitialize
 
         Public Property CategoryName As String = ""
