@@ -91,36 +91,37 @@ Module Module_GA
     Private Sub GA_Thread(my_URL As String)
         Try
             Dim retries As Integer = 0
-            GA_Active_Threads += 1
+            Threading.Interlocked.Increment(GA_Active_Threads)
             ' At most three attempts, 500 ms apart. The loop condition is never true, so only Exit
             ' Do or an exception ends the loop.
             Do
                 If (PRG_Exit = True) Then Exit Sub
                 retries += 1
-                Dim webU As New Net.WebClient
-                Dim bytes_GET As Byte() = Nothing
-                webU.Headers.Add(Net.HttpRequestHeader.UserAgent, "Mozilla/5.0 (Windows NT 6.1; WOW64) AppleWebKit/537.36 (KHTML, like Gecko) Chrome/34.0.1847.116 Safari/537.36")
-                Try : bytes_GET = webU.DownloadData(my_URL)
-                Catch ex As Exception
-                    ' 404 and 503 abort and are logged, 407 stops silently, and any other error
-                    ' retries.
-                    If (ex.Message.Contains("404") = True) Then
-                        Throw New Exception("404 not found")
-                    ElseIf (ex.Message.Contains("503") = True) Then
-                        Throw New Exception("503 too many requests")
-                    ElseIf (ex.Message.Contains("407") = True) Then
-                        Exit Do
-                    End If
-                End Try
-                If (bytes_GET Is Nothing = False) Then Exit Do
+                Using webU As New Net.WebClient
+                    Dim bytes_GET As Byte() = Nothing
+                    webU.Headers.Add(Net.HttpRequestHeader.UserAgent, "Mozilla/5.0 (Windows NT 6.1; WOW64) AppleWebKit/537.36 (KHTML, like Gecko) Chrome/34.0.1847.116 Safari/537.36")
+                    Try : bytes_GET = webU.DownloadData(my_URL)
+                    Catch ex As Exception
+                        ' 404 and 503 abort and are logged, 407 stops silently, and any other error
+                        ' retries.
+                        If (ex.Message.Contains("404") = True) Then
+                            Throw New Exception("404 not found")
+                        ElseIf (ex.Message.Contains("503") = True) Then
+                            Throw New Exception("503 too many requests")
+                        ElseIf (ex.Message.Contains("407") = True) Then
+                            Exit Do
+                        End If
+                    End Try
+                    If (bytes_GET Is Nothing = False) Then Exit Do
+                End Using
                 If (retries > 2) Then Throw New Exception("timeout")
                 System.Threading.Thread.Sleep(500)
                 Application.DoEvents()
             Loop Until (1 = 0)
-            GA_Active_Threads -= 1
+            Threading.Interlocked.Decrement(GA_Active_Threads)
         Catch ex As Exception
             Update_LOG("ERROR [GA_Thread(" & my_URL & ")] [" & ex.Message & "] " & ex.StackTrace, False, "", False)
-            GA_Active_Threads -= 1
+            Threading.Interlocked.Decrement(GA_Active_Threads)
         End Try
     End Sub
 
