@@ -20,6 +20,7 @@ Module Module_Internet
     Public Function WEB_Download(ByVal my_URL As String, Optional ByVal my_SavePATH As String = "", Optional ByVal my_UseFilenameUrl As Boolean = False, Optional ByRef my_ProgressBar As ProgressBar = Nothing, Optional ByVal my_ShowError As Boolean = False, Optional ByVal my_StandardTimeout As Boolean = False, Optional ByRef my_Error404 As Boolean = False, Optional ByRef my_ErrorTimeout As Boolean = False, Optional ByVal my_NoCache As Boolean = False, Optional ByVal my_Send_UserAgent As Boolean = True) As Byte()
         Dim mypageData As Byte() = Nothing
         Dim myFileWriter As System.IO.BinaryWriter = Nothing
+        Dim my_return As System.Net.HttpWebResponse = Nothing
 
         Try
             Dim my_tmpResponse() As Byte = New Byte(0) {}
@@ -39,7 +40,6 @@ Module Module_Internet
                 End If
 
                 Dim my_Request As System.Net.HttpWebRequest = Nothing
-                Dim my_return As System.Net.HttpWebResponse = Nothing
                 Try
                     my_return = Nothing : my_Request = Nothing
                     my_Request = CType(System.Net.WebRequest.Create(WEB_GetSID(my_URL, my_NoCache)), Net.HttpWebRequest)
@@ -88,12 +88,14 @@ Module Module_Internet
                 Return my_tmpResponse
             End If
 
-            Dim wc2 As New System.Net.WebClient
-            mypageData = wc2.DownloadData(WEB_GetSID(my_URL, my_NoCache))
+            Using wc2 As New System.Net.WebClient
+                mypageData = wc2.DownloadData(WEB_GetSID(my_URL, my_NoCache))
+            End Using
             Return mypageData
         Catch ex As Exception
 
             Try
+                If my_return IsNot Nothing Then my_return.Close()
                 If myFileWriter IsNot Nothing Then myFileWriter.Close()
             Catch ex1 As Exception
 
