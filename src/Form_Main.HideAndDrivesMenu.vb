@@ -1,4 +1,3 @@
-Imports MELNORO.Module_IniFile
 Imports MELNORO.Module_MyFunctions
 
 Partial Public Class Form_Main
