@@ -388,8 +388,8 @@ Partial Public Class Form_Main
                 If BarRead > Me.Width Then BarRead = Me.Width
                 If BarWrt > Me.Width Then BarWrt = Me.Width
 
-                If Me.Label_Speed_R.Size.Width <> BarRead Then Me.Label_Speed_R.Size = New System.Drawing.Point(BarRead, 2)
-                If Me.Label_Speed_W.Size.Width <> BarWrt Then Me.Label_Speed_W.Size = New System.Drawing.Point(BarWrt, 2)
+                If Me.Label_Speed_R.Size.Width <> BarRead Then Me.Label_Speed_R.Size = New Size(BarRead, 2)
+                If Me.Label_Speed_W.Size.Width <> BarWrt Then Me.Label_Speed_W.Size = New Size(BarWrt, 2)
             Else
                 ' DO NOT REFRESH
             End If
@@ -419,7 +419,7 @@ Partial Public Class Form_Main
         Me.Close()
     End Sub
 
-    Private Sub ToolStripMenuItem_Donate_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_Register.Click
+    Private Sub ToolStripMenuItem_Register_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_Register.Click
         ' LICENSE Registration form
         Form_Register.Show()
     End Sub
@@ -446,8 +446,8 @@ Partial Public Class Form_Main
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 ' The offset between cursor and form corner is kept, so the form does not jump.
                 ' For example, cursor X 500 with form X 480 gives a delta of 20.
-                PRV_DeltaX = ((Cursor.Position.X - Me.Location.X))
-                PRV_DeltaY = ((Cursor.Position.Y - Me.Location.Y))
+                PRV_DeltaX = Cursor.Position.X - Me.Location.X
+                PRV_DeltaY = Cursor.Position.Y - Me.Location.Y
                 ' Timer_POS moves the form while the button is held. MouseUp stops it.
                 Timer_POS.Enabled = True
             End If

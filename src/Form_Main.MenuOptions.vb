@@ -182,7 +182,7 @@ Partial Public Class Form_Main
         initDrives(True)
     End Sub
 
-    Private Sub TSM_SysTray_Type_Classic_Click(sender As Object, e As EventArgs) Handles TSM_SysTray_Type_Classic.Click, TSM_SysTray_Type_Disk.Click
+    Private Sub TSM_SysTray_Type_Click(sender As Object, e As EventArgs) Handles TSM_SysTray_Type_Classic.Click, TSM_SysTray_Type_Disk.Click
         TSM_SysTray_Type_Classic.Checked = False
         TSM_SysTray_Type_Disk.Checked = False
         sender.checked = True
@@ -295,27 +295,27 @@ Partial Public Class Form_Main
 
     Private Sub Refresh_Themes(my_LED_Type As String)
         ' remove theme entries from dropdown 
-        Dim ver = Directory.GetFiles(DAT_Path)
-        Dim already_loaded As Boolean
+        Dim dat_Files = Directory.GetFiles(DAT_Path)
+        Dim theme_removed As Boolean
 
         Dim theme_string As String = ""
         ' Dispose takes the item out of the dropdown, so the For Each is restarted after each
         ' removal instead of continuing. The loop ends after a full pass that finds no theme or
         ' download entry.
         Do
-            already_loaded = False
+            theme_removed = False
             For Each k In TSM_LED_Type.DropDownItems
                 ' Every dropdown item needs a Tag, because Tag.ToString is called on each one.
                 If k.Tag.ToString.StartsWith("THEME|") Or k.Tag.ToString.StartsWith("DOWNLOAD") Then
-                    already_loaded = True
+                    theme_removed = True
                     k.Dispose()
                     Exit For
                 End If
             Next
-        Loop While already_loaded
+        Loop While theme_removed
 
         ' add installed themes
-        For Each theme_string In ver
+        For Each theme_string In dat_Files
             ' Matching ignores case. For "Blue-theme.zip" the item is "Blue-theme" and its tag is
             ' "THEME|Blue-theme".
             If theme_string.ToUpper.EndsWith(".ZIP") And theme_string.ToUpper.Contains("-THEME") Then
@@ -327,26 +327,26 @@ Partial Public Class Form_Main
         Next
 
         ' add option to reload  themes option
-        Dim download_item = New ToolStripMenuItem("Reload installed themes")
+        Dim reload_item = New ToolStripMenuItem("Reload installed themes")
         ' Both extra entries use the tag "DOWNLOAD" so that the removal loop above clears them on
         ' the next refresh.
-        download_item.Tag = "DOWNLOAD"
-        download_item.BackColor = Color.GreenYellow
-        download_item.ForeColor = Color.Black
-        TSM_LED_Type.DropDownItems.Add(download_item)
-        AddHandler download_item.Click, Sub()
-                                            ReloadThemes()
-                                        End Sub
-
-        ' add option to download themes option
-        Dim reload_item = New ToolStripMenuItem(">> Download a new custom theme <<")
         reload_item.Tag = "DOWNLOAD"
-        reload_item.BackColor = Color.Yellow
+        reload_item.BackColor = Color.GreenYellow
         reload_item.ForeColor = Color.Black
         TSM_LED_Type.DropDownItems.Add(reload_item)
         AddHandler reload_item.Click, Sub()
-                                          CustomThemeDownload()
+                                          ReloadThemes()
                                       End Sub
+
+        ' add option to download themes option
+        Dim download_item = New ToolStripMenuItem(">> Download a new custom theme <<")
+        download_item.Tag = "DOWNLOAD"
+        download_item.BackColor = Color.Yellow
+        download_item.ForeColor = Color.Black
+        TSM_LED_Type.DropDownItems.Add(download_item)
+        AddHandler download_item.Click, Sub()
+                                            CustomThemeDownload()
+                                        End Sub
 
         'select current theme from menu
         For Each k In TSM_LED_Type.DropDownItems
