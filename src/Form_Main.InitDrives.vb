@@ -23,13 +23,13 @@ Partial Public Class Form_Main
         HDD_Rescan = True
         Dim my_Drives As DriveInfo() = DriveInfo.GetDrives()  'For each availables readys and fixed DRIVES
         Dim low As String = ""
-        Dim myDriveInfo_Count As Integer = 1
+        Dim probe_MaxRescan As Integer = 1
         ' Operator precedence makes this (same drive count And HDD_LastRescan <= 1) Or
-        ' my_ForceScan. With myDriveInfo_Count at 1, the quick probe runs on the first two calls
+        ' my_ForceScan. With probe_MaxRescan at 1, the quick probe runs on the first two calls
         ' after a rebuild, then stops until the drive count changes or a scan is forced.
-        If my_Drives.Length = HDD_RescanLenght And HDD_LastRescan <= myDriveInfo_Count Or my_ForceScan Then
+        If my_Drives.Length = HDD_RescanLenght And HDD_LastRescan <= probe_MaxRescan Or my_ForceScan Then
 
-            Dim mecajo As String = ""
+            Dim readable_Drives As String = ""
             For Each myDriveInfo_Q As DriveInfo In my_Drives  'For each availables readys and fixed DRIVES
                 Try
                     ' The probe skips A: by name before reading any other drive property. The
@@ -49,13 +49,13 @@ Partial Public Class Form_Main
                             Dim Rvalue As Single = Counter.RawValue
                             Counter.Dispose()
 
-                            mecajo += myDriveInfo_Q.Name
+                            readable_Drives += myDriveInfo_Q.Name
 
                         Catch ex As Exception
                             ' HDD_LastRescan equals 1 only on the second probe after a rebuild, so
                             ' in debug mode each failing drive is logged at most once per cycle,
                             ' not on every call.
-                            If DEBUG_DEV And HDD_LastRescan = myDriveInfo_Count Then
+                            If DEBUG_DEV And HDD_LastRescan = probe_MaxRescan Then
                                 Try
                                     Update_LOG("[ERROR] initDrives.rescan(" & Strings.Left(myDriveInfo_Q.Name, 2) & "): " & ex.Message, False, "", False)
                                 Catch exx As Exception
@@ -73,13 +73,13 @@ Partial Public Class Form_Main
                 End Try
 
             Next
-            ' mecajo joins the names of drives whose read counter opened, for example "C:\D:\". If
-            ' the count is the same but the string differs, such as "C:\E:\", a letter changed or
-            ' a counter appeared or vanished, so a full rebuild is forced.
-            If HDD_LastNames <> mecajo Then
+            ' readable_Drives joins the names of drives whose read counter opened, for example
+            ' "C:\D:\". If the count is the same but the string differs, such as "C:\E:\", a letter
+            ' changed or a counter appeared or vanished, so a full rebuild is forced.
+            If HDD_LastNames <> readable_Drives Then
                 my_ForceScan = True
             End If
-            HDD_LastNames = mecajo
+            HDD_LastNames = readable_Drives
         End If
         If my_Drives.Length <> HDD_RescanLenght Or my_ForceScan Then
             HDD_RescanLenght = my_Drives.Length
@@ -131,7 +131,7 @@ Partial Public Class Form_Main
             ReDim PRV_PCounter(0)
             Dim num As Integer = 0
             Dim dis As Integer = 0
-            Dim we_cannot As String = ""
+            Dim counter_Errors As String = ""
             Dim HDD_NotMonitor As String = Strings.UCase(Config_Read("HDDtoNotMonitor", "", False))
             Dim start_visible As Boolean = False
             If DAT_LED_Type = "DRIVELED" Then start_visible = True
@@ -147,40 +147,40 @@ Partial Public Class Form_Main
                         System.Windows.Forms.Application.DoEvents()
                         ' If this read throws, the drive never reaches the ReDim below.
                         ' PRV_PCounter gets no gap for it, num is not advanced, and its message
-                        ' goes into we_cannot instead.
+                        ' goes into counter_Errors instead.
                         Dim Rvalue As Single = Counter.RawValue
                         Counter.Dispose()
 
 
                         ReDim Preserve PRV_PCounter(num)
                         With PRV_PCounter(num)
-                            Dim drivi As String = Strings.Left(myDriveInfo.Name, 1).ToUpper
-                            Dim drivi_letter As String = Strings.Left(myDriveInfo.Name, 2).ToUpper
+                            Dim drive_Letter As String = Strings.Left(myDriveInfo.Name, 1).ToUpper
+                            Dim drive_Disk As String = Strings.Left(myDriveInfo.Name, 2).ToUpper
                             .pTSMenu = New ToolStripMenuItem
-                            .pTSMenu.Text = drivi_letter & " [" & myDriveInfo.VolumeLabel & "]"
+                            .pTSMenu.Text = drive_Disk & " [" & myDriveInfo.VolumeLabel & "]"
                             ' The Tag holds the bare upper-case letter, the same form the
                             ' HDDtoNotMonitor check uses.
-                            .pTSMenu.Tag = drivi
+                            .pTSMenu.Tag = drive_Letter
                             ToolStripMenuItem_HDDMonitor.DropDownItems.Add(.pTSMenu)
                             AddHandler .pTSMenu.Click, AddressOf ToolStripMenu_DrivesMonitor
                             ' Both the setting and the letter are upper case, so a value like
                             ' "|D|F|" leaves D and F with an unchecked menu item and no counters
                             ' or indicator controls. Each letter needs a pipe on both sides to
                             ' match.
-                            If InStr(HDD_NotMonitor, "|" & drivi & "|") = 0 Then
+                            If InStr(HDD_NotMonitor, "|" & drive_Letter & "|") = 0 Then
                                 .pTSMenu.Checked = True
-                                .pDisk = drivi_letter
+                                .pDisk = drive_Disk
                                 .pCounterR = New System.Diagnostics.PerformanceCounter
                                 .pCounterR.CategoryName = "LogicalDisk"
                                 .pCounterR.CounterName = "Disk Read Bytes/sec"
                                 .pCounterR.ReadOnly = True
-                                .pCounterR.InstanceName = drivi_letter
+                                .pCounterR.InstanceName = drive_Disk
 
                                 .pCounterW = New System.Diagnostics.PerformanceCounter
                                 .pCounterW.CategoryName = "LogicalDisk"
                                 .pCounterW.CounterName = "Disk Write Bytes/sec"
                                 .pCounterW.ReadOnly = True
-                                .pCounterW.InstanceName = drivi_letter
+                                .pCounterW.InstanceName = drive_Disk
 
                                 .pLabelHDD = New Label
                                 .pLabelHDD.Name = "Label_HDD_" & CStr(num)
@@ -194,12 +194,11 @@ Partial Public Class Form_Main
                                 ' Only the DRIVELED type shows the per-drive controls. Every other
                                 ' type shows the single HDDLED_Form image instead.
                                 .pLabelHDD.Visible = start_visible
-                                Dim my_SystemFont = New System.Drawing.Font(.pLabelHDD.Font.FontFamily, .pLabelHDD.Font.Size, .pLabelHDD.Font.Style)
-                                .pLabelHDD.Font = my_SystemFont 'Use the system default font
-                                .pLabelHDD.Text = drivi
+                                .pLabelHDD.Font = New System.Drawing.Font(.pLabelHDD.Font.FontFamily, .pLabelHDD.Font.Size, .pLabelHDD.Font.Style) 'Use the system default font
+                                .pLabelHDD.Text = drive_Letter
                                 .pLabelHDD.TextAlign = ContentAlignment.MiddleCenter
                                 .pLabelHDD.ContextMenuStrip = ContextMenuStrip_HDD
-                                .pLabelHDD.Tag = drivi_letter
+                                .pLabelHDD.Tag = drive_Disk
                                 AddHandler .pLabelHDD.MouseDown, AddressOf Form_LED_MouseDown
                                 AddHandler .pLabelHDD.MouseUp, AddressOf Form_LED_MouseUp
 
@@ -212,7 +211,7 @@ Partial Public Class Form_Main
                                 .pImage.SizeMode = PictureBoxSizeMode.StretchImage
                                 .pImage.Image = HDD_IconsBMP_16(1)
                                 .pImage.ContextMenuStrip = ContextMenuStrip_HDD
-                                .pImage.Tag = drivi_letter
+                                .pImage.Tag = drive_Disk
                                 AddHandler .pImage.MouseDown, AddressOf Form_LED_MouseDown
                                 AddHandler .pImage.MouseUp, AddressOf Form_LED_MouseUp
 
@@ -236,7 +235,7 @@ Partial Public Class Form_Main
                                 ' 2*31+30 = 92 and the last separator starts exactly at the edge.
                                 ' The height of 18 fits the 16-pixel controls plus one pixel above
                                 ' and below.
-                                Me.MaximumSize = New Point((dis * 31) + 30, 18)
+                                Me.MaximumSize = New Size((dis * 31) + 30, 18)
                                 ' num counts every drive with a working counter, monitored or not.
                                 ' dis counts only drives that got indicators, so columns stay
                                 ' packed with no hole for an excluded drive.
@@ -247,9 +246,9 @@ Partial Public Class Form_Main
                         End With
                         num += 1
                     Catch ex As Exception
-                        ' we_cannot is reported only when no drive succeeds. Otherwise these
+                        ' counter_Errors is reported only when no drive succeeds. Otherwise these
                         ' messages are dropped.
-                        we_cannot &= "ERROR [initDrives(" & my_ForceScan & ")] [" & myDriveInfo.Name.ToUpper & "] " & ex.Message & vbCrLf
+                        counter_Errors &= "ERROR [initDrives(" & my_ForceScan & ")] [" & myDriveInfo.Name.ToUpper & "] " & ex.Message & vbCrLf
                     End Try
 
 
@@ -385,8 +384,8 @@ Partial Public Class Form_Main
 
                 Me.Size = Me.MaximumSize
                 Me.Label_Background.Visible = True
-                Label_Speed_R.Location = New Point(0, Me.Size.Height - 5) : Label_Speed_R.Size = New Point(3, 2)
-                Label_Speed_W.Location = New Point(0, Me.Size.Height - 2) : Label_Speed_W.Size = New Point(3, 2)
+                Label_Speed_R.Location = New Point(0, Me.Size.Height - 5) : Label_Speed_R.Size = New Size(3, 2)
+                Label_Speed_W.Location = New Point(0, Me.Size.Height - 2) : Label_Speed_W.Size = New Size(3, 2)
             Else
                 Me.Label_Background.Visible = False
                 Me.HDDLED_Form.Size = HDD_IconsFORM(1).Size
@@ -400,8 +399,8 @@ Partial Public Class Form_Main
                     Me.MaximumSize = HDDLED_Form.Size
                     Me.Size = HDDLED_Form.Size
                 End If
-                Label_Speed_R.Location = New Point(0, HDDLED_Form.Size.Height + 1) : Label_Speed_R.Size = New Point(3, 2)
-                Label_Speed_W.Location = New Point(0, HDDLED_Form.Size.Height + 3) : Label_Speed_W.Size = New Point(3, 2)
+                Label_Speed_R.Location = New Point(0, HDDLED_Form.Size.Height + 1) : Label_Speed_R.Size = New Size(3, 2)
+                Label_Speed_W.Location = New Point(0, HDDLED_Form.Size.Height + 3) : Label_Speed_W.Size = New Size(3, 2)
             End If
             Label_Speed_R.Visible = HDD_BarsSpeed
             Label_Speed_W.Visible = HDD_BarsSpeed
@@ -409,27 +408,27 @@ Partial Public Class Form_Main
             ' searching the collected exception text, and anything matching neither phrase gets
             ' the general message listing every error.
             If num = 0 Then
-                Update_LOG(we_cannot, False, "", False)
-                If we_cannot.ToUpper.Contains("INPUT STRING WAS NOT IN A CORRECT FORMAT") Then
+                Update_LOG(counter_Errors, False, "", False)
+                If counter_Errors.ToUpper.Contains("INPUT STRING WAS NOT IN A CORRECT FORMAT") Then
                     GA_Report_ERR("initDrive INPUT STRING WAS NOT IN A CORRECT FORMAT")
                     If my_MsgBox("No drives found! Your Windows Performance Counter is corrupt." & vbCrLf & vbCrLf & "Read this to fix your problem: http://support.microsoft.com/kb/300956" & vbCrLf & vbCrLf & "Open the Microsoft KB page?", Windows.Forms.MessageBoxIcon.Warning, True) = Windows.Forms.DialogResult.Yes Then
                         Process.Start("http://support.microsoft.com/kb/300956")
                     End If
-                ElseIf we_cannot.ToUpper.Contains("CATEGORY DOES NOT EXIST") Then
+                ElseIf counter_Errors.ToUpper.Contains("CATEGORY DOES NOT EXIST") Then
                     GA_Report_ERR("initDrive CATEGORY DOES NOT EXIST")
                     If my_MsgBox("No drives found! Your Windows Performance Counter is disabled." & vbCrLf & vbCrLf & "Read this to fix your problem: http://technet.microsoft.com/en-us/library/cc784382%28WS.10%29.aspx" & vbCrLf & vbCrLf & "Open the Microsoft Technet page?", Windows.Forms.MessageBoxIcon.Warning, True) = Windows.Forms.DialogResult.Yes Then
                         Process.Start("http://technet.microsoft.com/en-us/library/cc784382%28WS.10%29.aspx")
                     End If
                 Else
                     GA_Report_ERR("initDrive no drives")
-                    my_MsgBox("No drives found! Possible errors:" & vbCrLf & vbCrLf & we_cannot, Windows.Forms.MessageBoxIcon.Warning, False)
+                    my_MsgBox("No drives found! Possible errors:" & vbCrLf & vbCrLf & counter_Errors, Windows.Forms.MessageBoxIcon.Warning, False)
                     If my_MsgBox("You can try to fix these errors by following these tips:" & vbCrLf & vbCrLf & "http://support.microsoft.com/kb/300956" & vbCrLf & vbCrLf & "http://technet.microsoft.com/en-us/library/cc784382%28WS.10%29.aspx" & vbCrLf & vbCrLf & "Open the Microsoft KB pages?", Windows.Forms.MessageBoxIcon.Warning, True) = Windows.Forms.DialogResult.Yes Then
                         Process.Start("http://support.microsoft.com/kb/300956")
                         Process.Start("http://technet.microsoft.com/en-us/library/cc784382%28WS.10%29.aspx")
                     End If
                 End If
                 my_MsgBox("The application will close. Please fix this error and execute again the software.", Windows.Forms.MessageBoxIcon.Information, False)
-                GA_Report_ERR(we_cannot)
+                GA_Report_ERR(counter_Errors)
                 ' This path returns before the end of the function, so HDD_Rescan stays True, and
                 ' the controls of the previous layout have already been disposed.
                 Return False
@@ -444,15 +443,14 @@ Partial Public Class Form_Main
             ' A rebuild resets HDD_LastRescan to 0. Later calls move it to 1 and then 2, and the
             ' cap keeps it at 2, so it cannot overflow and the probe above stays off.
             HDD_LastRescan += 1
-            If HDD_LastRescan > myDriveInfo_Count Then HDD_LastRescan = myDriveInfo_Count + 1
+            If HDD_LastRescan > probe_MaxRescan Then HDD_LastRescan = probe_MaxRescan + 1
         End If
 
         Try
             ' The free-space check runs on every call, not only after a rebuild. It compares bytes
             ' with HDD_FDS_Space.
             If HDD_FDS Then 'NOTIFY LOW FREE SPACE
-                Dim driveResp As String = ""
-                Dim HDD_NotMonitor22 As String = Strings.UCase(Config_Read("HDDtoNotMonitor", "", False))
+                Dim low_Drives As String = ""
                 For Each Item In PRV_PCounter
                     Try
                         If Item.pCounterR IsNot Nothing Then
@@ -460,7 +458,7 @@ Partial Public Class Form_Main
                             If myDriveInfo.IsReady Then
                                 If myDriveInfo.AvailableFreeSpace < HDD_FDS_Space Then
                                     'BOLD HDDLETTER
-                                    driveResp &= Item.pDisk
+                                    low_Drives &= Item.pDisk
                                     ' The amount is shown in whole megabytes: 524288000 free bytes
                                     ' give "500 MB".
                                     low &= Item.pDisk & " only " & FormatNumber(myDriveInfo.AvailableFreeSpace / 1024 / 1024, 0) & " MB availables" & vbCrLf
@@ -501,8 +499,8 @@ Partial Public Class Form_Main
                 ' drives stays the same, no new balloon appears unless HDD_FDS_RepeatWarning is
                 ' on. After every drive recovers, the old value is kept, so the same set going low
                 ' again also stays silent.
-                If (low <> "" And driveResp <> HDD_FDS_LastWarning) Or (low <> "" And HDD_FDS_RepeatWarning) Then
-                    HDD_FDS_LastWarning = driveResp
+                If (low <> "" And low_Drives <> HDD_FDS_LastWarning) Or (low <> "" And HDD_FDS_RepeatWarning) Then
+                    HDD_FDS_LastWarning = low_Drives
                     HDDLED_SysTray.BalloonTipIcon = ToolTipIcon.Warning
                     HDDLED_SysTray.BalloonTipTitle = "Warning! Low disk space!"
                     HDDLED_SysTray.BalloonTipText = low
