@@ -20,7 +20,7 @@ Module Module_Internet
     Public Function WEB_Download(ByVal my_URL As String, Optional ByVal my_SavePATH As String = "", Optional ByVal my_UseFilenameUrl As Boolean = False, Optional ByRef my_ProgressBar As ProgressBar = Nothing, Optional ByVal my_ShowError As Boolean = False, Optional ByVal my_StandardTimeout As Boolean = False, Optional ByRef my_Error404 As Boolean = False, Optional ByRef my_ErrorTimeout As Boolean = False, Optional ByVal my_NoCache As Boolean = False, Optional ByVal my_Send_UserAgent As Boolean = True) As Byte()
         Dim mypageData As Byte() = Nothing
         Dim myFileWriter As System.IO.BinaryWriter = Nothing
-        Dim my_return As System.Net.HttpWebResponse = Nothing
+        Dim my_Response As System.Net.HttpWebResponse = Nothing
 
         Try
             Dim my_tmpResponse() As Byte = New Byte(0) {}
@@ -41,19 +41,18 @@ Module Module_Internet
 
                 Dim my_Request As System.Net.HttpWebRequest = Nothing
                 Try
-                    my_return = Nothing : my_Request = Nothing
                     my_Request = CType(System.Net.WebRequest.Create(WEB_GetSID(my_URL, my_NoCache)), Net.HttpWebRequest)
                     If my_StandardTimeout Then my_Request.Timeout = 5000 Else my_Request.Timeout = WEB_Timeout * 1000
-                    my_return = CType(my_Request.GetResponse(), Net.HttpWebResponse)
+                    my_Response = CType(my_Request.GetResponse(), Net.HttpWebResponse)
                 Catch exhttp As Exception
                     Throw New Exception("[TIMEOUT] " & exhttp.Message)
                 End Try
 
-                Dim my_FileSize As Long = my_return.ContentLength
+                Dim my_FileSize As Long = my_Response.ContentLength
                 Dim my_BytesDownloaded As Long = 0
                 Dim my_FilePercent As Double = 0.0
                 Application.DoEvents()
-                Dim my_Stream As System.IO.Stream = my_return.GetResponseStream()
+                Dim my_Stream As System.IO.Stream = my_Response.GetResponseStream()
                 Dim myFileReader As New System.IO.BinaryReader(my_Stream)
                 Application.DoEvents()
                 myFileWriter = New System.IO.BinaryWriter(System.IO.File.Create(my_SavePATH))
@@ -88,14 +87,14 @@ Module Module_Internet
                 Return my_tmpResponse
             End If
 
-            Using wc2 As New System.Net.WebClient
-                mypageData = wc2.DownloadData(WEB_GetSID(my_URL, my_NoCache))
+            Using wc As New System.Net.WebClient
+                mypageData = wc.DownloadData(WEB_GetSID(my_URL, my_NoCache))
             End Using
             Return mypageData
         Catch ex As Exception
 
             Try
-                If my_return IsNot Nothing Then my_return.Close()
+                If my_Response IsNot Nothing Then my_Response.Close()
                 If myFileWriter IsNot Nothing Then myFileWriter.Close()
             Catch ex1 As Exception
 
