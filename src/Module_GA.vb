@@ -92,8 +92,8 @@ Module Module_GA
         Try
             Dim retries As Integer = 0
             Threading.Interlocked.Increment(GA_Active_Threads)
-            ' At most three attempts, 500 ms apart. The loop condition is never true, so only Exit
-            ' Do or an exception ends the loop.
+            ' At most three attempts, 500 ms apart. The loop has no condition, so only Exit Do or an
+            ' exception ends it.
             Do
                 If (PRG_Exit = True) Then Exit Sub
                 retries += 1
@@ -112,12 +112,12 @@ Module Module_GA
                             Exit Do
                         End If
                     End Try
-                    If (bytes_GET Is Nothing = False) Then Exit Do
+                    If bytes_GET IsNot Nothing Then Exit Do
                 End Using
                 If (retries > 2) Then Throw New Exception("timeout")
                 System.Threading.Thread.Sleep(500)
                 Application.DoEvents()
-            Loop Until (1 = 0)
+            Loop
             Threading.Interlocked.Decrement(GA_Active_Threads)
         Catch ex As Exception
             Update_LOG("ERROR [GA_Thread(" & my_URL & ")] [" & ex.Message & "] " & ex.StackTrace, False, "", False)
