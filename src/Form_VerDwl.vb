@@ -15,7 +15,7 @@ Public Class Form_VerDwl
     End Sub
 
     Public Sub showVerDwl(my_NewVer As String)
-        Dim my_ZIP_Data As String()
+        Dim my_News_Lines As String()
 
         ' stat tab setup
         Label_CurVer.Text = "Installed version: " & PRG_Version
@@ -26,8 +26,8 @@ Public Class Form_VerDwl
         If WEB_EXEUPD_NEW = "" Then
             TextBox_News.Text = "changelog not available. Check the site for more info."
         Else
-            my_ZIP_Data = WEB_EXEUPD_NEW.Split("|"c)
-            For Each RelInfo In my_ZIP_Data
+            my_News_Lines = WEB_EXEUPD_NEW.Split("|"c)
+            For Each RelInfo In my_News_Lines
                 TextBox_News.Text += "- " & RelInfo & vbNewLine
             Next
         End If

@@ -691,7 +691,7 @@ Module Module_MyFunctions
     'WRITE REGISTRY KEY //
     Private Function Registry_CreateKey(ByVal my_Tree As String, ByVal my_Key As String, ByVal my_Value As String, Optional my_Silence As Boolean = False) As Boolean
         Try
-            My.Computer.Registry.SetValue(my_Tree, my_Key, CObj(my_Value))
+            My.Computer.Registry.SetValue(my_Tree, my_Key, my_Value)
             Return True
         Catch ex As Exception
             ' Update_LOG shows a message box here too, so my_Silence only suppresses the second
